@@ -1,0 +1,49 @@
+Imports System.Reflection
+
+' Answers the modal dialogs that the code under test opens on this thread, as a user pressing Enter
+' would: each is first handed to answer, then its AcceptButton is clicked. Message box texts are kept.
+Friend Class Dialogs
+    Implements IDisposable
+    Private ReadOnly timer As New Timer With {.Interval = 100}
+    Private ReadOnly answered As New List(Of Form)
+    Public ReadOnly Shown As New List(Of String)
+
+    Public Sub New(Optional ByVal answer As Action(Of Form) = Nothing)
+        AddHandler timer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal AndAlso Not answered.Contains(x)).ToList()
+                    answered.Add(f)
+                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    Shown.Add(If(text Is Nothing, f.Text, text.GetValue(f)))
+                    If answer IsNot Nothing Then answer(f)
+                    f.AcceptButton.PerformClick()
+                Next
+            End Sub
+        timer.Start()
+    End Sub
+
+    ' Runs the program in a process of its own, for the jobs that end it with End, and ends it if
+    ' they did not.
+    Public Shared Sub RunProgram(ByVal drive As Action(Of Process))
+        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ol2bp.exe")
+        Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
+        Try
+            drive(program)
+        Finally
+            If Not program.HasExited Then program.Kill()
+        End Try
+    End Sub
+
+    ' Presses keys in a window of that process, once it shows, as a user would.
+    Public Shared Sub Press(ByVal window As String, ByVal keys As String)
+        Using xdotool As Process = Process.Start("xdotool", "search --sync --onlyvisible --name ""^" & window & "$"" sleep 1 windowfocus --sync key --delay 100 " & keys)
+            If Not xdotool.WaitForExit(20000) Then xdotool.Kill()
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+        ' Lets the closed forms leave the screen, where another process's windows are looked for.
+        Application.DoEvents()
+    End Sub
+End Class
