@@ -22,21 +22,30 @@ Friend Class Dialogs
         timer.Start()
     End Sub
 
-    ' Runs the program in a process of its own, for the jobs that end it with End, and ends it if
-    ' they did not.
+    ' Runs the program in a process of its own, for the jobs that end it with End, on a display of
+    ' its own, where no window of this process is found; ends both afterwards.
     Public Shared Sub RunProgram(ByVal drive As Action(Of Process))
+        Dim ownDisplay As String = Environment.GetEnvironmentVariable("DISPLAY")
+        Dim xvfb As Process = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -screen 0 1024x768x24") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Environment.SetEnvironmentVariable("DISPLAY", ":" & xvfb.StandardOutput.ReadLine())
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ol2bp.exe")
         Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
         Try
             drive(program)
         Finally
             If Not program.HasExited Then program.Kill()
+            xvfb.Kill()
+            Environment.SetEnvironmentVariable("DISPLAY", ownDisplay)
         End Try
     End Sub
 
-    ' Presses keys in a window of that process, once it shows, as a user would.
-    Public Shared Sub Press(ByVal window As String, ByVal keys As String)
-        Using xdotool As Process = Process.Start("xdotool", "search --sync --onlyvisible --name ""^" & window & "$"" sleep 1 windowfocus --sync key --delay 100 " & keys)
+    ' xdotool's commands that click the window found.
+    Public Const Click As String = "mousemove --window %1 5 5 click 1"
+
+    ' Finds the program's window of that name (a control's is its text), once it shows, and acts on
+    ' it with xdotool's commands, as a user would.
+    Public Shared Sub Act(ByVal window As String, ByVal commands As String)
+        Using xdotool As Process = Process.Start("xdotool", "search --sync --onlyvisible --name ""^" & window & "$"" sleep 1 " & commands)
             If Not xdotool.WaitForExit(20000) Then xdotool.Kill()
         End Using
     End Sub

@@ -9,9 +9,9 @@ Public Class FormTests
         File.SetLastWriteTime(helpFile, New Date(2000, 1, 1))
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", "touch")
         Dialogs.RunProgram(Sub(program)
-                               Dialogs.Press("Browse For Folder", "Return")
+                               Dialogs.Act("OK", Dialogs.Click)
                                ' Five tabs lead from the first field to README.
-                               Dialogs.Press("UserSelectionsForm", "Tab Tab Tab Tab Tab F1")
+                               Dialogs.Act("UserSelectionsForm", "windowfocus sleep 0.5 key --delay 100 Tab Tab Tab Tab Tab F1")
                                Assert.True(SpinWait.SpinUntil(Function() File.GetLastWriteTime(helpFile).Year > 2000, 10000))
                            End Sub)
     End Sub

@@ -60,8 +60,8 @@ Public Class StartTests
     <Fact>
     Public Sub EscOnTheSelectionsFormQuits()
         Dialogs.RunProgram(Sub(program)
-                               Dialogs.Press("Browse For Folder", "Return")
-                               Dialogs.Press("UserSelectionsForm", "Escape")
+                               Dialogs.Act("OK", Dialogs.Click)
+                               Dialogs.Act("UserSelectionsForm", "windowfocus sleep 0.5 key Escape")
                                Assert.True(program.WaitForExit(10000))
                            End Sub)
     End Sub
