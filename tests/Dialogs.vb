@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Answers the modal dialogs that the code under test opens on this thread, as a user pressing Enter
 ' would: each is first handed to answer, then its AcceptButton is clicked. Message box texts are kept.
 Friend Class Dialogs
@@ -52,7 +50,5 @@ Friend Class Dialogs
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
-        ' Lets the closed forms leave the screen, where another process's windows are looked for.
-        Application.DoEvents()
     End Sub
 End Class

@@ -1,5 +1,3 @@
-Imports System.Threading
-
 Public Class FormTests
 
     <Fact>
@@ -12,7 +10,7 @@ Public Class FormTests
                                Dialogs.Act("OK", Dialogs.Click)
                                ' Five tabs lead from the first field to README.
                                Dialogs.Act("UserSelectionsForm", "windowfocus sleep 0.5 key --delay 100 Tab Tab Tab Tab Tab F1")
-                               Assert.True(SpinWait.SpinUntil(Function() File.GetLastWriteTime(helpFile).Year > 2000, 10000))
+                               Assert.True(Threading.SpinWait.SpinUntil(Function() File.GetLastWriteTime(helpFile).Year > 2000, 10000))
                            End Sub)
     End Sub
 

@@ -1,5 +1,3 @@
-Imports Outlook = Microsoft.Office.Interop.Outlook
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Friend Module Store
@@ -14,7 +12,7 @@ Friend Module Store
             File.WriteAllLines(Path.Combine(root, parts(0), i & ".txt"), parts.Skip(1))
         Next
         Environment.SetEnvironmentVariable("OUTLOOK_STORE", root)
-        StartupModule.olNS = CType(CreateObject("Outlook.Application"), Outlook.Application).GetNamespace("MAPI")
+        StartupModule.olNS = CType(CreateObject("Outlook.Application"), Microsoft.Office.Interop.Outlook.Application).GetNamespace("MAPI")
         Return root
     End Function
 

@@ -3,9 +3,6 @@
 ' names holds a subfolder for each default folder (Contacts, Calendar, Inbox); each file in it is
 ' one item of 'Name: value' lines, whose MessageClass line (IPM.Contact, IPM.Appointment, IPM.Note)
 ' gives its kind.
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Text.RegularExpressions
 
 Public Enum OlDefaultFolders
     olFolderInbox = 6
