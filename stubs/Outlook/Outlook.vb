@@ -16,7 +16,7 @@ Public Enum OlObjectClass
     olMail = 43
 End Enum
 
-<ComVisible(True), ProgId("Outlook.Application")>
+<ProgId("Outlook.Application")>
 Public Class Application
     Public Function GetNamespace(ByVal Type As String) As [NameSpace]
         Return New [NameSpace]()
