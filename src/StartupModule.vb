@@ -36,7 +36,7 @@ Module StartupModule
         ' User chooses folder to save to
         ' Default is last one used
         UserSelectionsForm.FolderBrowserDialog1.SelectedPath = ol2bpSettings.Default.SaveFolder
-        UserSelectionsForm.FolderBrowserDialog1.ShowDialog()
+        If UserSelectionsForm.FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then End
         SaveFolder = UserSelectionsForm.FolderBrowserDialog1.SelectedPath
         ol2bpSettings.Default.SaveFolder = SaveFolder
         ' Filenames are prefixed with the save folder
@@ -48,7 +48,7 @@ Module StartupModule
         UserSelectionsForm.WeeksToAdd.Value = ol2bpSettings.Default.WeeksToAdd
         UserSelectionsForm.WeeksToSubtract.Value = ol2bpSettings.Default.WeeksToSubtract
         UserSelectionsForm.SeparatorString.Text = ol2bpSettings.Default.separator
-        UserSelectionsForm.ShowDialog()
+        If UserSelectionsForm.ShowDialog() <> DialogResult.OK Then End
         WeeksToAdd = Convert.ToInt32(UserSelectionsForm.WeeksToAdd.Value)
         WeeksToSubtract = Convert.ToInt32(UserSelectionsForm.WeeksToSubtract.Value)
         separator = UserSelectionsForm.SeparatorString.Text
@@ -103,6 +103,7 @@ Module StartupModule
 ' Any error ends only this export. Main then goes on to the next one, and the file may be left
 ' partly written.
 ErrorHandler:
+        If tFile <> "" Then My.Computer.FileSystem.DeleteFile(tFile)
         MsgBox("Could not access Contacts")
         Exit Sub
     End Sub
@@ -148,6 +149,7 @@ ErrorHandler:
         My.Computer.FileSystem.DeleteFile(tFile)
         Exit Sub
 ErrorHandler:
+        If tFile <> "" Then My.Computer.FileSystem.DeleteFile(tFile)
         MsgBox("Could not access Calendar")
         Exit Sub
     End Sub
@@ -192,6 +194,7 @@ ErrorHandler:
         My.Computer.FileSystem.DeleteFile(tFile)
         Exit Sub
 ErrorHandler:
+        If tFile <> "" Then My.Computer.FileSystem.DeleteFile(tFile)
         MsgBox("could not access the Inbox folder")
         Exit Sub
     End Sub

@@ -58,7 +58,11 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub EscOnTheSelectionsFormQuits()
+    Public Sub CancelOnTheFolderDialogOrEscOnTheSelectionsFormQuits()
+        Dialogs.RunProgram(Sub(program)
+                               Dialogs.Act("Cancel", Dialogs.Click)
+                               Assert.True(program.WaitForExit(10000))
+                           End Sub)
         Dialogs.RunProgram(Sub(program)
                                Dialogs.Act("OK", Dialogs.Click)
                                Dialogs.Act("UserSelectionsForm", "windowfocus sleep 0.5 key Escape")
