@@ -23,7 +23,7 @@ Public Class UserSelectionsForm
     End Sub
 
     '"README" button (help button) on form
-    Private Sub HelpButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadmeButton.Click, ReadmeButton.HelpRequested
+    Private Sub ReadmeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadmeButton.Click, ReadmeButton.HelpRequested
         System.Windows.Forms.Help.ShowHelp(ReadmeButton, HelpProvider1.HelpNamespace)
     End Sub
 
