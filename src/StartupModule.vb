@@ -49,8 +49,8 @@ Module StartupModule
         UserSelectionsForm.WeeksToSubtract.Value = ol2bpSettings.Default.WeeksToSubtract
         UserSelectionsForm.SeparatorString.Text = ol2bpSettings.Default.separator
         If UserSelectionsForm.ShowDialog() <> DialogResult.OK Then End
-        WeeksToAdd = Convert.ToInt32(UserSelectionsForm.WeeksToAdd.Value)
-        WeeksToSubtract = Convert.ToInt32(UserSelectionsForm.WeeksToSubtract.Value)
+        WeeksToAdd = UserSelectionsForm.WeeksToAdd.Value
+        WeeksToSubtract = UserSelectionsForm.WeeksToSubtract.Value
         separator = UserSelectionsForm.SeparatorString.Text
         ol2bpSettings.Default.WeeksToAdd = WeeksToAdd
         ol2bpSettings.Default.WeeksToSubtract = WeeksToSubtract
