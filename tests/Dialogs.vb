@@ -20,7 +20,7 @@ Friend Class Dialogs
         timer.Start()
     End Sub
 
-    ' Runs the program in a process of its own, for the jobs that end it with End, on a display of
+    ' Runs the program in a process of its own, for the tests that end it with End, on a display of
     ' its own, where no window of this process is found; ends both afterwards.
     Public Shared Sub RunProgram(ByVal drive As Action(Of Process))
         Dim ownDisplay As String = Environment.GetEnvironmentVariable("DISPLAY")
